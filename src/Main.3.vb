@@ -1,0 +1,637 @@
+Imports System
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Text
+
+Partial Public Class Main
+    Inherits System.Windows.Forms.Form
+
+#Region "Define Main Variables"
+
+    ''' <summary>
+    ''' Shared, so there is one log buffer for every instance. Clear List replaces it with an empty
+    ''' one.
+    ''' </summary>
+    Public Shared LogsBuilder As System.Text.StringBuilder
+
+#End Region
+
+#Region "Controls"
+
+#End Region
+
+#Region "Form Events"
+
+    Private Sub buttonAbout_Click(ByVal sender As Object, ByVal e As EventArgs)
+        About.ShowDialog()
+    End Sub
+
+    Private Sub listViewUMDs_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles listViewUMDs.SelectedIndexChanged
+        ' While either worker is busy the selection leaves the menu and result box untouched.
+        If backgroundWorkerAddingFiles.IsBusy = False AndAlso backgroundWorkerRenaming.IsBusy = False Then
+            RemoveFilesToolStripMenuItem.Enabled = True
+            OpenFileLocationToolStripMenuItem.Enabled = True
+            ' The open-location action needs exactly one selected item.
+            If listViewUMDs.SelectedItems.Count = 1 Then
+                OpenFileLocationToolStripMenuItem.Enabled = True
+                ' SubItems(19) holds text kept for the item, which is shown when not blank.
+                ' Otherwise the naming preview is built. Every item must have at least 20
+                ' sub-items.
+                If listViewUMDs.SelectedItems(0).SubItems(19).Text.Trim <> "" Then
+                    textBoxResults.Text = listViewUMDs.SelectedItems(0).SubItems(19).Text
+                Else
+                    textBoxResults.Text = Preview()
+                End If
+            ElseIf listViewUMDs.SelectedItems.Count > 1 Then
+                OpenFileLocationToolStripMenuItem.Enabled = False
+                ' Shown as "( selected / total )", e.g. "( 3 / 12 )".
+                textBoxResults.Text = String.Format("( {0} / {1} )", listViewUMDs.SelectedItems.Count, listViewUMDs.Items.Count)
+            Else
+                ' Nothing selected: only the counts are shown, e.g. "( 0 / 12 )", and both item
+                ' actions are disabled.
+                textBoxResults.Text = String.Format("( {0} / {1} )", listViewUMDs.SelectedItems.Count, listViewUMDs.Items.Count)
+                OpenFileLocationToolStripMenuItem.Enabled = False
+                RemoveFilesToolStripMenuItem.Enabled = False
+            End If
+        End If
+    End Sub
+
+    Private Sub listViewUMDs_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles listViewUMDs.KeyUp
+        If backgroundWorkerAddingFiles.IsBusy = False AndAlso backgroundWorkerRenaming.IsBusy = False Then
+            ' KeyData must equal Delete exactly, so a modified Delete such as Shift+Delete removes
+            ' nothing.
+            If e.KeyData = Keys.Delete Then
+                For i As Integer = 0 To listViewUMDs.SelectedItems.Count - 1
+                    ' The loop count is read once, and each Remove shrinks SelectedItems, so index
+                    ' 0 is always the next selected item. For example, 3 selected items means
+                    ' three passes, each removing the current first one.
+                    listViewUMDs.SelectedItems.Item(0).Remove()
+                Next
+                textBoxResults.Text = String.Format("( {0} / {1} )", listViewUMDs.SelectedItems.Count, listViewUMDs.Items.Count)
+                ' When the list is empty the count is replaced by the add-files prompt. Each "*"
+                ' becomes a double quote.
+                If listViewUMDs.Items.Count = 0 Then textBoxResults.Text = "*Drag'n'Drop* or Press *File->Add* to add ISO\CSO files".Replace("*", Chr(34))
+            ElseIf e.KeyData = (Keys.A Or Keys.Control) Then
+                For un As Integer = 0 To listViewUMDs.Items.Count - 1
+                    listViewUMDs.Items.Item(un).Selected = True
+                Next
+            End If
+        Else
+            ' Escape only cancels while a worker is busy. When idle, Delete and Ctrl+A are handled
+            ' instead.
+            If e.KeyData = Keys.Escape Then
+                CancelOperation()
+            End If
+        End If
+    End Sub
+    Private Sub PSPISORenamer_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Settings are saved before the confirmation, so they are written even when the user then
+        ' chooses No.
+        If StartError = False Then SaveCFG()
+        ' AllowExit False asks for confirmation. Answering No sets e.Cancel and keeps the form
+        ' open.
+        If AllowExit = False Then
+            Dim ClosingApp As DialogResult = MessageBox.Show("Operation is in progress..." & vbNewLine & _
+                                                "Do you want to exit?", _
+                                                "Warning!", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            If ClosingApp = Windows.Forms.DialogResult.No Then
+                e.Cancel = True
+            Else
+                ' Errors from aborting the thread or cancelling are discarded so the form still
+                ' closes.
+                Try
+                    If Not _thread Is Nothing Then
+                        If _thread.IsAlive Then _thread.Abort()
+                    End If
+                    CancelOperation()
+                Catch ex As Exception
+                End Try
+            End If
+        End If
+    End Sub
+
+#End Region
+
+#Region "Column Tool Strip Events"
+
+    'Show or Hide the column
+    ' Region
+    Private Sub RegionToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles RegionToolStripMenuItem.CheckedChanged
+        ' Resizing is skipped until the form's handle exists. A hidden column is one with width 0.
+        If Me.IsHandleCreated Then
+            If RegionToolStripMenuItem.Checked Then
+                columnRegion.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                ' Width 0 hides the column; ColumnWidthChanged then counts it as hidden because it
+                ' is 15 or less.
+                columnRegion.Width = 0
+                columnRegion.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' UMD ID
+    Private Sub IDToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles IDToolStripMenuItem.CheckedChanged
+        If Me.IsHandleCreated Then
+            If IDToolStripMenuItem.Checked Then
+                columnID.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnID.Width = 0
+                columnID.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Name
+    Private Sub NameToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles NameToolStripMenuItem.CheckedChanged
+        If Me.IsHandleCreated Then
+            If NameToolStripMenuItem.Checked Then
+                columnName.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnName.Width = 0
+                columnName.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Dirname
+    Private Sub DirNameToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles DirNameToolStripMenuItem.CheckedChanged
+        If Me.IsHandleCreated Then
+            If DirNameToolStripMenuItem.Checked Then
+                columnDirName.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnDirName.Width = 0
+                columnDirName.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Filename
+    Private Sub FileNameToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles FileNameToolStripMenuItem.CheckedChanged
+        If Me.IsHandleCreated Then
+            If FileNameToolStripMenuItem.Checked Then
+                columnFilename.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnFilename.Width = 0
+                columnFilename.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Release Data
+    Private Sub ReleaseDataToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles ReleaseDataToolStripMenuItem.CheckedChanged
+        If Me.IsHandleCreated Then
+            If ReleaseDataToolStripMenuItem.Checked Then
+                columnRelDate.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnRelDate.Width = 0
+                columnRelDate.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Group ID
+    Private Sub GroupToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles GroupToolStripMenuItem.CheckedChanged
+        If Me.IsHandleCreated Then
+            If GroupToolStripMenuItem.Checked Then
+                columnGroup.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnGroup.Width = 0
+                columnGroup.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Source
+    Private Sub SourceToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles SourceToolStripMenuItem.CheckedChanged
+        If Me.IsHandleCreated Then
+            If SourceToolStripMenuItem.Checked Then
+                columnSource.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnSource.Width = 0
+                columnSource.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Dump State
+    Private Sub DumpStateToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles DumpStateToolStripMenuItem.CheckedChanged
+        If Me.IsHandleCreated Then
+            If DumpStateToolStripMenuItem.Checked Then
+                columnDump.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnDump.Width = 0
+                columnDump.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' CRC32
+    Private Sub CRC32ToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles CRC32ToolStripMenuItem.CheckedChanged
+        If Me.IsHandleCreated Then
+            If CRC32ToolStripMenuItem.Checked Then
+                columnCRC32.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnCRC32.Width = 0
+                columnCRC32.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Genres
+    Private Sub GenreToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles GenreToolStripMenuItem.CheckedChanged
+        If Me.IsHandleCreated Then
+            If GenreToolStripMenuItem.Checked Then
+                columnGenre.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnGenre.Width = 0
+                columnGenre.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Game Tags
+    Private Sub GameTagToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles GameTagToolStripMenuItem.CheckedChanged
+        If Me.IsHandleCreated Then
+            If GameTagToolStripMenuItem.Checked Then
+                columnTag.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnTag.Width = 0
+                columnTag.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Publisher
+    Private Sub PublisherToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+        If Me.IsHandleCreated Then
+            If PublisherToolStripMenuItem.Checked Then
+                columnPublisher.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnPublisher.Width = 0
+                columnPublisher.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Langs
+    Private Sub LanguagesToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+        If Me.IsHandleCreated Then
+            If LanguagesToolStripMenuItem.Checked Then
+                columnLang.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnLang.Width = 0
+                columnLang.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Format
+    Private Sub FormatToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+        If Me.IsHandleCreated Then
+            If FormatToolStripMenuItem.Checked Then
+                columnFormat.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnFormat.Width = 0
+                columnFormat.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Verified CRC32
+    Private Sub ISOCRC32ToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+        If Me.IsHandleCreated Then
+            If ISOCRC32ToolStripMenuItem.Checked Then
+                columnVerifiedCRC32.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnVerifiedCRC32.Width = 0
+                columnVerifiedCRC32.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' ParentalLevel
+    Private Sub ParentalLevelToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+        If Me.IsHandleCreated Then
+            If ParentalLevelToolStripMenuItem.Checked Then
+                columnParentalLevel.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnParentalLevel.Width = 0
+                columnParentalLevel.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+    ' Firmware
+    Private Sub FirmwareToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+        If Me.IsHandleCreated Then
+            If FirmwareToolStripMenuItem.Checked Then
+                columnFirmware.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
+            Else
+                columnFirmware.Width = 0
+                columnFirmware.AutoResize(ColumnHeaderAutoResizeStyle.None)
+            End If
+        End If
+    End Sub
+
+    ' All
+    Private Sub AllToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles AllToolStripMenuItem.CheckedChanged
+        ' Every item in contextMenuColumns except "AllToolStripMenuItem" is cast to
+        ' ToolStripMenuItem. Any other item type there, such as a separator, would throw
+        ' InvalidCastException. BeginUpdate/EndUpdate hold redraws while many columns change.
+        listViewUMDs.BeginUpdate()
+        If AllToolStripMenuItem.Checked Then
+            For su As Integer = 0 To contextMenuColumns.Items.Count - 1
+                If contextMenuColumns.Items(su).Name <> "AllToolStripMenuItem" Then
+                    ' While All is checked, each column item is unchecked, clicked and then
+                    ' disabled so it cannot be toggled on its own.
+                    CType(contextMenuColumns.Items(su), ToolStripMenuItem).Checked = False
+                    CType(contextMenuColumns.Items(su), ToolStripMenuItem).PerformClick()
+                    CType(contextMenuColumns.Items(su), ToolStripMenuItem).Enabled = False
+                End If
+            Next
+        Else
+            ' Unchecking All re-enables each column item before clicking it; a disabled item would
+            ' not respond to PerformClick.
+            For s As Integer = 0 To contextMenuColumns.Items.Count - 1
+                If contextMenuColumns.Items(s).Name <> "AllToolStripMenuItem" Then
+                    CType(contextMenuColumns.Items(s), ToolStripMenuItem).Enabled = True
+                    CType(contextMenuColumns.Items(s), ToolStripMenuItem).PerformClick()
+                End If
+            Next
+        End If
+        listViewUMDs.EndUpdate()
+    End Sub
+
+#End Region
+
+#Region "Order\Format Change"
+
+    Private Sub comboBoxOrderFormat_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles comboBoxOrderFormat.SelectedIndexChanged
+        ' The chosen pattern is stored first so Preview uses it.
+        Configurations.SelectedFormat = comboBoxOrderFormat.Text
+        textBoxResults.Text = Preview()
+    End Sub
+
+#End Region
+
+#Region "ListView Right Click Events"
+    ' Add files
+    Private Sub AddFilesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddFilesToolStripMenuItem.Click
+        Dim OpenDialogWindow As New OpenFileDialog
+        With OpenDialogWindow
+            .Title = "Add ISO\CSO files"
+            .Filter = "Supported files (*.iso;*.cso)|*.iso;*.cso"
+            .CheckFileExists = True
+            .Multiselect = True
+            .RestoreDirectory = True
+            .SupportMultiDottedExtensions = True
+            textBoxResults.Text = String.Format("Adding files...")
+            Dim FileName As String
+            If .ShowDialog = Windows.Forms.DialogResult.OK Then
+                EnableCtrls(False)
+                For Each FileName In .FileNames
+                    ' Each returned name is checked again for existence and extension. ToLower
+                    ' makes ".ISO" and ".Cso" match too.
+                    If File.Exists(FileName) Then
+                        If (FileName.ToLower.EndsWith(".iso")) Or (FileName.ToLower.EndsWith(".cso")) Then
+                            ' Paths are queued in ListOfAddedFilesAndFolders for the adding
+                            ' worker.
+                            ListOfAddedFilesAndFolders.Add(FileName)
+                        End If
+                    End If
+                Next
+                If ListOfAddedFilesAndFolders.Count > 0 Then
+                    ' A second run is never started while one is busy. The new paths stay in the
+                    ' shared list.
+                    If backgroundWorkerAddingFiles.IsBusy = False Then
+                        backgroundWorkerAddingFiles.RunWorkerAsync()
+                    End If
+                End If
+                textBoxResults.Text = String.Format("( {0} / {1} )", listViewUMDs.SelectedItems.Count, listViewUMDs.Items.Count)
+            Else
+                textBoxResults.Text = String.Format("( {0} / {1} )", listViewUMDs.SelectedItems.Count, listViewUMDs.Items.Count)
+            End If
+        End With
+    End Sub
+    ' Remove Files 
+    Private Sub RemoveFilesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RemoveFilesToolStripMenuItem.Click
+        For i As Integer = 0 To listViewUMDs.SelectedItems.Count - 1
+            ' Index 0 is removed on every pass because each Remove shifts the remaining selection
+            ' down. The loop bound is fixed at the starting selection count.
+            listViewUMDs.SelectedItems.Item(0).Remove()
+        Next
+        textBoxResults.Text = String.Format("( {0} / {1} )", listViewUMDs.SelectedItems.Count, listViewUMDs.Items.Count)
+        If listViewUMDs.Items.Count = 0 Then textBoxResults.Text = "*Drag'n'Drop* or Press on *File->Add* to add ISO\CSO files".Replace("*", Chr(34))
+    End Sub
+    ' Open File Location
+    Private Sub OpenFileLocationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenFileLocationToolStripMenuItem.Click
+        If listViewUMDs.SelectedItems.Count = 1 Then
+            ' Tag holds the item's full file path. Its folder is quoted so a path with spaces
+            ' reaches the shell as one argument.
+            Process.Start(Chr(34) & Path.GetDirectoryName(CType(listViewUMDs.SelectedItems.Item(0).Tag, String)) & Chr(34))
+        End If
+    End Sub
+    ' Clear List
+    Private Sub ClearListToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ClearListToolStripMenuItem.Click
+        If listViewUMDs.Items.Count > 0 Then
+            listViewUMDs.Items.Clear()
+            textBoxResults.Clear()
+            RemoveFilesToolStripMenuItem.Enabled = False
+            ' Clearing the list also starts a fresh log.
+            LogsBuilder = New System.Text.StringBuilder
+            textBoxResults.Text = "*Drag'n'Drop* or Press on *File->Add* to add ISO\CSO files".Replace("*", Chr(34))
+        End If
+    End Sub
+
+#End Region
+
+#Region "ToolStrip Events"
+
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
+    Private Sub HomepageToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HomepageToolStripMenuItem.Click
+        Try
+            Process.Start("https://renamer-homepage.example/")
+        Catch ex As Exception
+            MsgBox(ex.Message, CType(262144, MsgBoxStyle), "Error Openning URL")
+        End Try
+    End Sub
+    Private Sub DonateToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DonateToolStripMenuItem.Click
+        Dim checkout As New StringBuilder
+        checkout.AppendLine("If you want to donate, contact me or visit my homepage:")
+        checkout.AppendLine("https://renamer-homepage.example")
+        MessageBox.Show(checkout.ToString, "Donate", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Sub AboutToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AboutToolStripMenuItem1.Click
+        About.ShowDialog()
+    End Sub
+
+    Private Sub ConfigsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ConfigsToolStripMenuItem.Click
+        AdvConfigs.ShowDialog()
+        ' The current text is captured before Items.Clear, which would empty the selection. It is
+        ' restored after the profiles are reloaded.
+        Dim SelectedItem As String = comboBoxOrderFormat.Text
+        comboBoxOrderFormat.Items.Clear()
+        For Each format As String In Configurations.FormatsProfile
+            comboBoxOrderFormat.Items.Add(format)
+        Next
+        comboBoxOrderFormat.Text = SelectedItem
+        ' Controls stay disabled while every row is rebuilt and are enabled again at the end.
+        EnableCtrls(False)
+
+        Dim RegionL As String
+        Dim ID As String
+        Dim Game_Genre As String
+        Dim Languages As String
+
+        ' Each sub-item's Tag keeps its value as first read, and Text is rebuilt from it. Text at
+        ' 1, 2, 11 and 14 is reset from the Tags to the region, ID, genre and language layouts
+        ' before any case change.
+        listViewUMDs.BeginUpdate()
+        For i As Integer = 0 To listViewUMDs.Items.Count - 1
+            ' Get original info from tags
+            RegionL = CStr(listViewUMDs.Items.Item(i).SubItems(1).Tag)
+            ID = CStr(listViewUMDs.Items.Item(i).SubItems(2).Tag)
+            Game_Genre = CStr(listViewUMDs.Items.Item(i).SubItems(11).Tag)
+            Languages = CStr(listViewUMDs.Items.Item(i).SubItems(14).Tag)
+            ' Set region, ID, Genre, and Language back to default layout before the new output cases.
+            listViewUMDs.Items.Item(i).SubItems(1).Text = getRegionLayout(RegionL)
+            listViewUMDs.Items.Item(i).SubItems(2).Text = getIDLayout(ID)
+            listViewUMDs.Items.Item(i).SubItems(11).Text = getGenreLayout(Game_Genre)
+            listViewUMDs.Items.Item(i).SubItems(14).Text = SetOutputCases(getLangsLayout(Languages))
+            ' With OutputCase 0, sub-items 1 to 13 are re-derived from their Tags. That overwrites
+            ' the region, ID and genre layouts, so they must be applied again after the loop.
+            If Configurations.OutputCase = 0 Then
+                For sub_item As Integer = 1 To 13
+                    listViewUMDs.Items.Item(i).SubItems(sub_item).Text = SetOutputCases(CStr(listViewUMDs.Items.Item(i).SubItems(sub_item).Tag))
+                Next
+                ' Set region, ID, Genre, and Language back to default layout after the new output cases.
+                listViewUMDs.Items.Item(i).SubItems(1).Text = getRegionLayout(RegionL)
+                listViewUMDs.Items.Item(i).SubItems(2).Text = getIDLayout(ID)
+                listViewUMDs.Items.Item(i).SubItems(11).Text = getGenreLayout(Game_Genre)
+                listViewUMDs.Items.Item(i).SubItems(14).Text = SetOutputCases(getLangsLayout(Languages))
+            Else
+                ' For any other OutputCase, the case is applied to the Text already set above.
+                ' Languages at 14 is outside this range and was cased when it was set.
+                For sul As Integer = 1 To 13
+                    listViewUMDs.Items.Item(i).SubItems(sul).Text = SetOutputCases(listViewUMDs.Items.Item(i).SubItems(sul).Text)
+                Next
+            End If
+        Next
+        listViewUMDs.EndUpdate()
+        textBoxResults.Text = Preview()
+        EnableCtrls(True)
+    End Sub
+
+    Private Sub WrittenByQuabetorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles WrittenByQuabetorToolStripMenuItem.Click
+        About.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Also applied to the About, AdvConfigs and ViewLogs forms so they are not hidden behind the
+    ''' main window.
+    ''' </summary>
+    Private Sub AlwaysOnTopToolStripMenuItem_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles AlwaysOnTopToolStripMenuItem.CheckedChanged
+        Configurations.OnTop = AlwaysOnTopToolStripMenuItem.Checked
+        If AlwaysOnTopToolStripMenuItem.Checked Then
+            Me.TopMost = True
+            About.TopMost = True
+            AdvConfigs.TopMost = True
+            ViewLogs.TopMost = True
+        Else
+            Me.TopMost = False
+            About.TopMost = False
+            AdvConfigs.TopMost = False
+            ViewLogs.TopMost = False
+        End If
+    End Sub
+
+    Private Sub ReadmeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ReadmeToolStripMenuItem.Click
+        Try
+            Process.Start(Chr(34) & ReadmeFile & Chr(34))
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error Opening Readme.txt file!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
+    End Sub
+
+    Private Sub AutoSizeListToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles AutoSizeListToolStripMenuItem.CheckedChanged
+        Configurations.ColumnsAutoResize = AutoSizeListToolStripMenuItem.Checked
+        If Configurations.ColumnsAutoResize Then
+            If listViewUMDs.Items.Count > 0 Then
+                ' Only visible columns (width above 0) are resized, so hidden columns stay hidden.
+                For aze As Integer = 0 To listViewUMDs.Columns.Count - 1
+                    ' Column 1 is always set to 60 rather than fitted to its content.
+                    If aze = 1 Then
+                        ' to get always 60 width
+                        If listViewUMDs.Columns.Item(aze).Width > 0 Then listViewUMDs.Columns.Item(aze).Width = 60
+                    Else
+                        If listViewUMDs.Columns.Item(aze).Width > 0 Then
+                            listViewUMDs.Columns.Item(aze).AutoResize(ColumnHeaderAutoResizeStyle.ColumnContent)
+                        End If
+                    End If
+                Next
+            End If
+        End If
+    End Sub
+
+    Private Sub AddFromFoldersToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddFromFoldersToolStripMenuItem.Click
+        Dim Folderbrowser As New FolderBrowserDialog
+        With Folderbrowser
+            .Description = "Add ISO\CSO from folders and subfolders:"
+            .ShowNewFolderButton = False
+            If .ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' The folder path goes into the same list as single files, so the adding worker
+                ' receives both kinds of path.
+                ListOfAddedFilesAndFolders.Add(.SelectedPath)
+                If ListOfAddedFilesAndFolders.Count > 0 Then
+                    If backgroundWorkerAddingFiles.IsBusy = False Then
+                        backgroundWorkerAddingFiles.RunWorkerAsync()
+                    End If
+                End If
+            Else
+                textBoxResults.Text = String.Format("( {0} / {1} )", listViewUMDs.SelectedItems.Count, listViewUMDs.Items.Count)
+            End If
+        End With
+    End Sub
+
+    Private Sub SearchSubfoldersToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+        Configurations.SearchSubfolders = SearchSubfoldersToolStripMenuItem.Checked
+    End Sub
+
+    Private Sub PSVitaReadyToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+        Configurations.PSVitaReady = PSVitaReadyToolStripMenuItem.Checked
+        ' In this mode the naming pattern cannot be chosen.
+        If Configurations.PSVitaReady Then
+            comboBoxOrderFormat.Enabled = False
+        Else
+            comboBoxOrderFormat.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Column i is matched to context-menu item i, so the menu must list its column items in the
+    ''' same order as the list view's columns, starting at index 1. A width above 15 counts as shown
+    ''' and a narrower one as hidden. Changing Checked here raises that item's CheckedChanged
+    ''' handler, so dragging a hidden column wider than 15 also auto-sizes it to its header.
+    ''' </summary>
+    Private Sub listViewUMDs_ColumnWidthChanged(sender As Object, e As ColumnWidthChangedEventArgs) Handles listViewUMDs.ColumnWidthChanged
+        listViewUMDs.BeginUpdate()
+        For i As Integer = 1 To listViewUMDs.Columns.Count - 1
+            If listViewUMDs.Columns.Item(i).Width > 15 Then
+                If CType(contextMenuColumns.Items(i), ToolStripMenuItem).Checked = False Then
+                    CType(contextMenuColumns.Items(i), ToolStripMenuItem).Checked = True
+                End If
+            Else
+                If CType(contextMenuColumns.Items(i), ToolStripMenuItem).Checked = True Then
+                    CType(contextMenuColumns.Items(i), ToolStripMenuItem).Checked = False
+                Else
+                    CType(contextMenuColumns.Items(i), ToolStripMenuItem).Checked = False
+                End If
+            End If
+        Next
+        ' Column 12 is given a fixed width of 80 whenever it is visible. The string "80" is
+        ' converted to an Integer implicitly.
+        If listViewUMDs.Columns.Item(12).Width > 15 Then
+            columnTag.Width = "80"
+        End If
+        listViewUMDs.EndUpdate()
+    End Sub
+
+    Private Sub AutoAddCopyToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+        Configurations.AllowCopyNums = AutoAddCopyToolStripMenuItem.Checked
+    End Sub
+
+    Private Sub VerifyISOsToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+        Configurations.VerifyISOs = VerifyISOsToolStripMenuItem.Checked
+    End Sub
+
+#End Region
+
+End Class
