@@ -171,7 +171,7 @@ Partial Class AdvConfigs
         Me.comboBoxFormatsProfile.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(250, Byte), Integer))
         Me.comboBoxFormatsProfile.ForeColor = System.Drawing.Color.Black
         Me.comboBoxFormatsProfile.FormattingEnabled = True
-        Me.comboBoxFormatsProfile.Items.AddRange(New Object() {"%NAME%", "%REGION%", "%ID%", "%CRC32%", "%DIRNAME%", "%FILENAME%", "%DATE%", "%GROUP%", "%SOURCE%", "%DUMPSTATE%", "%GENRE%", "%GAMETAG%", "%PUBLISHER%", "%LANG%", "%FORMAT%", "%VCRC32%", "%PL%", "%FW%", "", "%ID% %REGION%", "%ID% %NAME% %REGION%", "%ID% %REGION% %NAME%", "%NAME% %ID%", "%NAME% %ID% %REGION%", "%NAME% %REGION%", "%NAME% %REGION% %ID%"})
+        Me.comboBoxFormatsProfile.Items.AddRange(New Object() {"%NAME%", "%REGION%", "%ID%", "%CRC32%", "%DIRNAME%", "%FILENAME%", "%DATE%", "%GROUP%", "%SOURCE%", "%DUMP%", "%GENRE%", "%TAG%", "%PUBLISHER%", "%LANG%", "%FORMAT%", "%VCRC32%", "%PL%", "%FW%", "", "%ID% %REGION%", "%ID% %NAME% %REGION%", "%ID% %REGION% %NAME%", "%NAME% %ID%", "%NAME% %ID% %REGION%", "%NAME% %REGION%", "%NAME% %REGION% %ID%"})
         Me.comboBoxFormatsProfile.Location = New System.Drawing.Point(12, 324)
         Me.comboBoxFormatsProfile.Name = "comboBoxFormatsProfile"
         Me.comboBoxFormatsProfile.Size = New System.Drawing.Size(443, 21)

@@ -2,6 +2,7 @@ Imports System
 Imports System.ComponentModel
 Imports System.IO
 Imports System.Text
+Imports System.Text.RegularExpressions
 
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
@@ -14,9 +15,146 @@ Partial Public Class Main
     ''' </summary>
     Public Shared LogsBuilder As System.Text.StringBuilder
 
+    Public Configurations As New Configurations
+
 #End Region
 
 #Region "Controls"
+
+    ''' <summary>
+    ''' Switches the controls that start work; the list and the results box stay enabled so that
+    ''' Escape still reaches the list while a worker runs.
+    ''' </summary>
+    Public Sub EnableCtrls(ByVal Enable As Boolean)
+        AllowExit = Enable
+        listViewUMDs.Enabled = True
+        textBoxResults.Enabled = True
+        buttonRenameNames.Enabled = Enable
+        comboBoxOrderFormat.Enabled = Enable AndAlso Not Configurations.PSVitaReady
+        AddFilesToolStripMenuItem.Enabled = Enable
+        AddFromFoldersToolStripMenuItem.Enabled = Enable
+        ClearListToolStripMenuItem.Enabled = Enable
+        ConfigsToolStripMenuItem.Enabled = Enable
+    End Sub
+
+    Public Sub CancelOperation()
+        If backgroundWorkerAddingFiles.IsBusy Then backgroundWorkerAddingFiles.CancelAsync()
+        If backgroundWorkerRenaming.IsBusy Then backgroundWorkerRenaming.CancelAsync()
+    End Sub
+
+#End Region
+
+#Region "Layouts"
+
+    ''' <summary>
+    ''' A region code (US, EU, JP, AS, KO) in the layout chosen in AdvConfigs, from listOfRegions.
+    ''' </summary>
+    Public Function getRegionLayout(ByVal Region As String) As String
+        Dim Columns As Integer() = {2, 3, 4, 4, 0, 1, 5}
+        For Each Entry As String In listOfRegions
+            If String.Equals(Entry.Split(","c)(0), Region, StringComparison.OrdinalIgnoreCase) Then
+                Dim Layout As String = Entry.Split(","c)(Columns(Configurations.RegionLayout)).Trim
+                Return If(Configurations.RegionLayout = 3, Layout.ToUpper, Layout)
+            End If
+        Next
+        Return Region
+    End Function
+
+    Public Function getIDLayout(ByVal ID As String) As String
+        Dim Separators As String() = {"", "-", "_"}
+        If ID Is Nothing OrElse ID.Replace("-", "").Replace("_", "").Length <> 9 Then Return ID
+        Return ID.Replace("-", "").Replace("_", "").Insert(4, Separators(Configurations.GameIDLayout))
+    End Function
+
+    ''' <summary>
+    ''' "General » Specific" as it is, its general part, or its specific part, as AdvConfigs.Preview
+    ''' splits it.
+    ''' </summary>
+    Public Function getGenreLayout(ByVal Genre As String) As String
+        If Genre Is Nothing Then Return Genre
+        Select Case Configurations.Genrelayout
+            Case 1
+                Return Genre.Split("»"c)(0).Replace(" ", "")
+            Case 2
+                Dim myGenreRegEx As Match = Regex.Match(Genre, "[»]\s[A-Za-z0-9]*", RegexOptions.None)
+                If myGenreRegEx.Success Then Return myGenreRegEx.Value.Replace("»", "").Trim
+        End Select
+        Return Genre
+    End Function
+
+    ''' <summary>
+    ''' Comma-separated language names as names, two-letter or three-letter codes from listOfLangs.
+    ''' </summary>
+    Public Function getLangsLayout(ByVal Langs As String) As String
+        If Langs Is Nothing Then Return Langs
+        Dim Layouts As New List(Of String)
+        For Each Lang As String In Langs.Split(","c)
+            Dim Layout As String = Lang.Trim
+            For Each Entry As String In listOfLangs
+                If String.Equals(Entry.Split(","c)(0), Lang.Trim, StringComparison.OrdinalIgnoreCase) Then Layout = Entry.Split(","c)(Configurations.Langslayout).Trim
+            Next
+            Layouts.Add(Layout)
+        Next
+        Return String.Join(", ", Layouts)
+    End Function
+
+    Public Function SetOutputCases(ByVal Text As String) As String
+        Select Case Configurations.OutputCase
+            Case 1
+                Return Text.ToUpper
+            Case 2
+                Return Text.ToLower
+        End Select
+        Return Text
+    End Function
+
+    ''' <summary>
+    ''' The value of a row's sub-item in its chosen layout.
+    ''' </summary>
+    Private Function getSubItemLayout(ByVal SubItem As Integer, ByVal Value As String) As String
+        Select Case SubItem
+            Case 1
+                Return getRegionLayout(Value)
+            Case 2
+                Return getIDLayout(Value)
+            Case 11
+                Return getGenreLayout(Value)
+            Case 14
+                Return getLangsLayout(Value)
+        End Select
+        Return Value
+    End Function
+
+    ''' <summary>
+    ''' Replaces the tokens that AdvConfigs.Preview replaces with the row's values (sub-item Tags).
+    ''' </summary>
+    Private Function FillTokens(ByVal Format As String, ByVal Item As ListViewItem) As String
+        Dim Tokens As String() = {"", "%REGION%", "%ID%", "%NAME%", "%DIRNAME%", "%FILENAME%", "%DATE%", "%GROUP%", "%SOURCE%", "%DUMP%", "%CRC32%", "%GENRE%", "%TAG%", "%PUBLISHER%", "%LANG%", "%FORMAT%", "%VCRC32%", "%PL%", "%FW%"}
+        For i As Integer = 1 To Tokens.Length - 1
+            Dim Value As String = getSubItemLayout(i, CStr(Item.SubItems(i).Tag))
+            If i = 5 Then Value = Path.GetFileNameWithoutExtension(Value)
+            Format = StringFunctions.Replace(Format, Tokens(i), Value, StringComparison.CurrentCultureIgnoreCase)
+        Next
+        Return Format
+    End Function
+
+    ''' <summary>
+    ''' The new name of a listed file: the selected format cleaned as AdvConfigs.Preview cleans its
+    ''' sample, or the game's ID alone for PSVita, with the file's extension.
+    ''' </summary>
+    Private Function GetNewFileName(ByVal Item As ListViewItem) As String
+        Dim NewName As String = getIDLayout(CStr(Item.SubItems(2).Tag))
+        If Not Configurations.PSVitaReady Then
+            NewName = FillTokens(Configurations.SelectedFormat, Item).Replace("%", "").Replace("  ", " ").Trim
+            NewName = SetOutputCases(trimSPCharacters(NewName, Configurations.SpecialCharacters))
+        End If
+        Return NewName & Path.GetExtension(CStr(Item.Tag))
+    End Function
+
+    Public Function Preview() As String
+        If listViewUMDs.SelectedItems.Count = 1 Then Return GetNewFileName(listViewUMDs.SelectedItems(0))
+        Return String.Format("( {0} / {1} )", listViewUMDs.SelectedItems.Count, listViewUMDs.Items.Count)
+    End Function
 
 #End Region
 
@@ -108,6 +246,80 @@ Partial Public Class Main
                 End Try
             End If
         End If
+    End Sub
+
+    Private Sub PSPISORenamer_Load(sender As Object, e As EventArgs) Handles Me.Load
+        LogsBuilder = New System.Text.StringBuilder
+        PSPDatabaseFile = Path.Combine(Application.StartupPath, "PSPISORenamer.db")
+        CFGFilePath = Path.Combine(Application.StartupPath, "PSPISORenamer.cfg")
+        ReadmeFile = Path.Combine(Application.StartupPath, "Readme.txt")
+        ' Each Name=Value line sets the Configurations field of that name; FormatsProfile lines
+        ' make up the list of format profiles.
+        Try
+            If File.Exists(CFGFilePath) Then
+                Configurations.FormatsProfile.Clear()
+                For Each Line As String In File.ReadAllLines(CFGFilePath)
+                    Dim Setting As Reflection.FieldInfo = GetType(Configurations).GetField(Line.Split("="c)(0))
+                    Dim Value As String = Line.Substring(Line.IndexOf("="c) + 1)
+                    If Setting Is Nothing Then
+                    ElseIf Setting.Name = "FormatsProfile" Then
+                        Configurations.FormatsProfile.Add(Value)
+                    Else
+                        Setting.SetValue(Configurations, Convert.ChangeType(Value, Setting.FieldType))
+                    End If
+                Next
+            End If
+        Catch ex As Exception
+            StartError = True
+            LogsBuilder.AppendLine("An error occurred while reading the settings file:").AppendLine(ex.Message).AppendLine(CFGFilePath).AppendLine()
+        End Try
+        AlwaysOnTopToolStripMenuItem.Checked = Configurations.OnTop
+        AutoSizeListToolStripMenuItem.Checked = Configurations.ColumnsAutoResize
+        SearchSubfoldersToolStripMenuItem.Checked = Configurations.SearchSubfolders
+        AutoAddCopyToolStripMenuItem.Checked = Configurations.AllowCopyNums
+        PSVitaReadyToolStripMenuItem.Checked = Configurations.PSVitaReady
+        VerifyISOsToolStripMenuItem.Checked = Configurations.VerifyISOs
+        For Each format As String In Configurations.FormatsProfile
+            comboBoxOrderFormat.Items.Add(format)
+        Next
+        comboBoxOrderFormat.SelectedItem = Configurations.SelectedFormat
+        If comboBoxOrderFormat.SelectedIndex < 0 AndAlso comboBoxOrderFormat.Items.Count > 0 Then comboBoxOrderFormat.SelectedIndex = 0
+        Dim ColumnsMenu As New ColumnsClick(listViewUMDs, contextMenuColumns)
+        AddHandler contextMenuColumns.Opening, AddressOf ColumnsMenu.ContextMenuColumns_Opening
+        ' Column order, full row select and double buffering go through Windows calls.
+        Try
+            If Configurations.ColumnsOrder <> "" Then ColumnsReOrders.LoadColumnsOrder(listViewUMDs, Configurations.ColumnsOrder)
+            SetWindowTheme(listViewUMDs.Handle, "explorer", Nothing)
+            SendMessage(listViewUMDs.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, TVS_EX_DOUBLEBUFFER, TVS_EX_DOUBLEBUFFER)
+        Catch ex As Exception
+            LogsBuilder.AppendLine("An error occurred while setting up the list:").AppendLine(ex.Message).AppendLine()
+        End Try
+    End Sub
+
+    Private Sub PSPISORenamer_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        If StartError Then
+            MessageBox.Show(LogsBuilder.ToString, "Error starting PSP ISO Renamer", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            EnableCtrls(True)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Writes every Configurations field as a Name=Value line, one line per format profile.
+    ''' </summary>
+    Public Sub SaveCFG()
+        Configurations.ColumnsOrder = ColumnsReOrders.SaveColumnsOrder(listViewUMDs)
+        Dim CFG As New StringBuilder
+        For Each Setting As Reflection.FieldInfo In GetType(Configurations).GetFields()
+            If Setting.Name = "FormatsProfile" Then
+                For Each format As String In Configurations.FormatsProfile
+                    CFG.AppendLine("FormatsProfile=" & format)
+                Next
+            Else
+                CFG.AppendLine(Setting.Name & "=" & CStr(Setting.GetValue(Configurations)))
+            End If
+        Next
+        File.WriteAllText(CFGFilePath, CFG.ToString)
     End Sub
 
 #End Region
@@ -602,6 +814,8 @@ Partial Public Class Main
     ''' handler, so dragging a hidden column wider than 15 also auto-sizes it to its header.
     ''' </summary>
     Private Sub listViewUMDs_ColumnWidthChanged(sender As Object, e As ColumnWidthChangedEventArgs) Handles listViewUMDs.ColumnWidthChanged
+        ' Mono raises this while InitializeComponent sets widths, before the menu holds its items.
+        If Not Me.IsHandleCreated Then Return
         listViewUMDs.BeginUpdate()
         For i As Integer = 1 To listViewUMDs.Columns.Count - 1
             If listViewUMDs.Columns.Item(i).Width > 15 Then

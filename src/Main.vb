@@ -806,5 +806,16 @@ Partial Public Class ColumnsClick
         End If
     End Sub
 
+    ''' <summary>
+    ''' The list view's first child window is its header: its screen rectangle is kept and the
+    ''' enumeration stops.
+    ''' </summary>
+    Private Function EnumWindowCallBack(ByVal hwnd As IntPtr, ByVal lParam As IntPtr) As Boolean
+        Dim rect As RECT
+        GetWindowRect(hwnd, rect)
+        _headerRect = Rectangle.FromLTRB(rect.Left, rect.Top, rect.Right, rect.Bottom)
+        Return False
+    End Function
+
 End Class
 #End Region
