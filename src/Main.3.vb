@@ -463,7 +463,7 @@ Partial Public Class Main
         End If
     End Sub
     ' Publisher
-    Private Sub PublisherToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub PublisherToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles PublisherToolStripMenuItem.CheckedChanged
         If Me.IsHandleCreated Then
             If PublisherToolStripMenuItem.Checked Then
                 columnPublisher.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
@@ -474,7 +474,7 @@ Partial Public Class Main
         End If
     End Sub
     ' Langs
-    Private Sub LanguagesToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub LanguagesToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles LanguagesToolStripMenuItem.CheckedChanged
         If Me.IsHandleCreated Then
             If LanguagesToolStripMenuItem.Checked Then
                 columnLang.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
@@ -485,7 +485,7 @@ Partial Public Class Main
         End If
     End Sub
     ' Format
-    Private Sub FormatToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub FormatToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles FormatToolStripMenuItem.CheckedChanged
         If Me.IsHandleCreated Then
             If FormatToolStripMenuItem.Checked Then
                 columnFormat.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
@@ -496,7 +496,7 @@ Partial Public Class Main
         End If
     End Sub
     ' Verified CRC32
-    Private Sub ISOCRC32ToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ISOCRC32ToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles ISOCRC32ToolStripMenuItem.CheckedChanged
         If Me.IsHandleCreated Then
             If ISOCRC32ToolStripMenuItem.Checked Then
                 columnVerifiedCRC32.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
@@ -507,7 +507,7 @@ Partial Public Class Main
         End If
     End Sub
     ' ParentalLevel
-    Private Sub ParentalLevelToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ParentalLevelToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles ParentalLevelToolStripMenuItem.CheckedChanged
         If Me.IsHandleCreated Then
             If ParentalLevelToolStripMenuItem.Checked Then
                 columnParentalLevel.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
@@ -518,7 +518,7 @@ Partial Public Class Main
         End If
     End Sub
     ' Firmware
-    Private Sub FirmwareToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub FirmwareToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles FirmwareToolStripMenuItem.CheckedChanged
         If Me.IsHandleCreated Then
             If FirmwareToolStripMenuItem.Checked Then
                 columnFirmware.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
@@ -560,9 +560,155 @@ Partial Public Class Main
 
 #End Region
 
+#Region "Background Workers"
+
+    ''' <summary>
+    ''' The built-in database, embedded in the program. GetDiscInfos zeroes the array it is given,
+    ''' so every call returns a new one.
+    ''' </summary>
+    Private Function BuiltInDatabaseBytes() As Byte()
+        Using Resource As Stream = GetType(Main).Assembly.GetManifestResourceStream("PSPISORenamer.db")
+            Dim Bytes(CInt(Resource.Length) - 1) As Byte
+            Resource.Read(Bytes, 0, Bytes.Length)
+            Return Bytes
+        End Using
+    End Function
+
+    Private Sub backgroundWorkerAddingFiles_DoWork(sender As Object, e As DoWorkEventArgs) Handles backgroundWorkerAddingFiles.DoWork
+        ListOfFoundedFiles.Clear()
+        For Each Added As String In ListOfAddedFilesAndFolders.ToArray
+            If Directory.Exists(Added) Then
+                ListOfFoundedFiles.AddRange(_SearchInsideFolders.GetFiles(Added, Configurations.SearchSubfolders))
+            ElseIf Added.ToLower.EndsWith(".iso") Or Added.ToLower.EndsWith(".cso") Then
+                ListOfFoundedFiles.Add(Added)
+            End If
+        Next
+        For i As Integer = 0 To ListOfFoundedFiles.Count - 1
+            If backgroundWorkerAddingFiles.CancellationPending Then
+                e.Cancel = True
+                Exit For
+            End If
+            Dim ISOFile As String = CStr(ListOfFoundedFiles(i))
+            Dim DiscInfos As New GetDiscInfos(PSPDatabaseFile, If(BuiltInDatabase, BuiltInDatabaseBytes(), Nothing))
+            DiscInfos.loadDisc(ISOFile, If(Configurations.VerifyISOs, GetCrc32.GetFileCrc32(ISOFile), ""))
+            backgroundWorkerAddingFiles.ReportProgress(CInt((i + 1) * 100 / ListOfFoundedFiles.Count), DiscInfos)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' One row per disc: each sub-item's Tag holds the value as read and its Text that value in
+    ''' its layout and the output case, as ConfigsToolStripMenuItem_Click rebuilds them.
+    ''' </summary>
+    Private Sub backgroundWorkerAddingFiles_ProgressChanged(sender As Object, e As ProgressChangedEventArgs) Handles backgroundWorkerAddingFiles.ProgressChanged
+        Dim DiscInfos As GetDiscInfos = CType(e.UserState, GetDiscInfos)
+        Dim Values As String() = {Path.GetFileName(DiscInfos.InputFile), DiscInfos.Region, DiscInfos.ID, DiscInfos.Name, DiscInfos.DirName, DiscInfos.FileName, DiscInfos.ReleaseDate, DiscInfos.Group, DiscInfos.Source, DiscInfos.DumpState, DiscInfos.Crc32, DiscInfos.Genre, DiscInfos.GameTag, DiscInfos.Publisher, DiscInfos.Lang, DiscInfos.Format, DiscInfos.Vcrc32, DiscInfos.ParentalLevel, DiscInfos.FirmwareVersion, If(DiscInfos.ID Is Nothing, "Not found in the database.", "")}
+        Dim Item As New ListViewItem(Values(0))
+        Item.Tag = DiscInfos.InputFile
+        Item.SubItems(0).Tag = Values(0)
+        For i As Integer = 1 To Values.Length - 1
+            Dim Value As String = If(Values(i), "")
+            Item.SubItems.Add(If(i <= 14, SetOutputCases(getSubItemLayout(i, Value)), Value)).Tag = Value
+        Next
+        listViewUMDs.Items.Add(Item)
+        textBoxResults.Text = String.Format("Adding files... {0}%", e.ProgressPercentage)
+    End Sub
+
+    Private Sub backgroundWorkers_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles backgroundWorkerAddingFiles.RunWorkerCompleted, backgroundWorkerRenaming.RunWorkerCompleted
+        If e.Error IsNot Nothing Then LogsBuilder.AppendLine("An error occurred while processing files:").AppendLine(e.Error.Message).AppendLine()
+        ListOfAddedFilesAndFolders.Clear()
+        EnableCtrls(True)
+        If Configurations.ColumnsAutoResize Then AutoSizeListToolStripMenuItem_CheckedChanged(sender, e)
+        textBoxResults.Text = String.Format("( {0} / {1} )", listViewUMDs.SelectedItems.Count, listViewUMDs.Items.Count)
+    End Sub
+
+    Private Sub listViewUMDs_DragEnter(sender As Object, e As DragEventArgs) Handles listViewUMDs.DragEnter
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.Copy
+    End Sub
+
+    ''' <summary>
+    ''' Dropped files and folders join the same queue as File > Add; the worker keeps the discs.
+    ''' </summary>
+    Private Sub listViewUMDs_DragDrop(sender As Object, e As DragEventArgs) Handles listViewUMDs.DragDrop
+        ListOfAddedFilesAndFolders.AddRange(CType(e.Data.GetData(DataFormats.FileDrop), String()))
+        If ListOfAddedFilesAndFolders.Count > 0 AndAlso backgroundWorkerAddingFiles.IsBusy = False Then
+            EnableCtrls(False)
+            backgroundWorkerAddingFiles.RunWorkerAsync()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Names and folders are worked out here, on the list's thread; the worker moves the files.
+    ''' Rows whose disc the database doesn't know get no new name.
+    ''' </summary>
+    Private Sub buttonRenameNames_Click(sender As Object, e As EventArgs) Handles buttonRenameNames.Click
+        If listViewUMDs.Items.Count > 0 AndAlso backgroundWorkerAddingFiles.IsBusy = False AndAlso backgroundWorkerRenaming.IsBusy = False Then
+            Dim Jobs As New ArrayList
+            For Each Item As ListViewItem In listViewUMDs.Items
+                Dim Folder As String = Path.GetDirectoryName(CStr(Item.Tag))
+                If Configurations.MoveFiles Then Folder = StringFunctions.Replace(FillTokens(Configurations.MoveFilesLocation, Item), "%CFD%", Folder, StringComparison.CurrentCultureIgnoreCase)
+                Jobs.Add(New Object() {Item, CStr(Item.Tag), If(CStr(Item.SubItems(2).Tag) = "", Nothing, GetNewFileName(Item)), Folder})
+            Next
+            EnableCtrls(False)
+            backgroundWorkerRenaming.RunWorkerAsync(Jobs)
+        End If
+    End Sub
+
+    Private Sub backgroundWorkerRenaming_DoWork(sender As Object, e As DoWorkEventArgs) Handles backgroundWorkerRenaming.DoWork
+        Dim Jobs As ArrayList = CType(e.Argument, ArrayList)
+        For i As Integer = 0 To Jobs.Count - 1
+            If backgroundWorkerRenaming.CancellationPending Then
+                e.Cancel = True
+                Exit For
+            End If
+            Dim Job As Object() = CType(Jobs(i), Object())
+            Dim OldPath As String = CStr(Job(1))
+            Dim NewName As String = CStr(Job(2))
+            Dim Folder As String = CStr(Job(3))
+            Dim NewPath As String = OldPath
+            Dim Result As String
+            Try
+                If NewName Is Nothing Then
+                    Result = "Not renamed: the disc is not in the database."
+                Else
+                    Directory.CreateDirectory(Folder)
+                    NewPath = Path.Combine(Folder, NewName)
+                    Dim CopyNum As Integer = 0
+                    While Configurations.AllowCopyNums AndAlso NewPath <> OldPath AndAlso File.Exists(NewPath)
+                        CopyNum += 1
+                        NewPath = Path.Combine(Folder, String.Format("{0} (Copy {1}){2}", Path.GetFileNameWithoutExtension(NewName), CopyNum, Path.GetExtension(NewName)))
+                    End While
+                    If NewPath <> OldPath AndAlso File.Exists(NewPath) Then
+                        Result = "Not renamed: " & NewPath & " already exists."
+                        LogsBuilder.AppendLine("An error occurred while renaming file:").AppendLine(Result).AppendLine(OldPath).AppendLine()
+                        NewPath = OldPath
+                    Else
+                        If NewPath <> OldPath Then File.Move(OldPath, NewPath)
+                        Result = "Renamed to " & Path.GetFileName(NewPath) & If(Configurations.MoveFiles, ", moved to " & Folder, "")
+                    End If
+                End If
+            Catch ex As Exception
+                LogsBuilder.AppendLine("An error occurred while renaming file:").AppendLine(ex.Message).AppendLine(OldPath).AppendLine()
+                Result = "Not renamed: " & ex.Message
+                NewPath = OldPath
+            End Try
+            backgroundWorkerRenaming.ReportProgress(CInt((i + 1) * 100 / Jobs.Count), New Object() {Job(0), NewPath, Result})
+        Next
+    End Sub
+
+    Private Sub backgroundWorkerRenaming_ProgressChanged(sender As Object, e As ProgressChangedEventArgs) Handles backgroundWorkerRenaming.ProgressChanged
+        Dim Renamed As Object() = CType(e.UserState, Object())
+        Dim Item As ListViewItem = CType(Renamed(0), ListViewItem)
+        Item.Tag = Renamed(1)
+        Item.SubItems(0).Text = Path.GetFileName(CStr(Renamed(1)))
+        Item.SubItems(19).Text = CStr(Renamed(2))
+        textBoxResults.Text = String.Format("Renaming... {0}%", e.ProgressPercentage)
+    End Sub
+
+#End Region
+
 #Region "Order\Format Change"
 
-    Private Sub comboBoxOrderFormat_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles comboBoxOrderFormat.SelectedIndexChanged
+    Private Sub comboBoxOrderFormat_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles comboBoxOrderFormat.SelectedIndexChanged, comboBoxOrderFormat.TextUpdate
         ' The chosen pattern is stored first so Preview uses it.
         Configurations.SelectedFormat = comboBoxOrderFormat.Text
         textBoxResults.Text = Preview()
@@ -722,6 +868,10 @@ Partial Public Class Main
         EnableCtrls(True)
     End Sub
 
+    Private Sub LogsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LogsToolStripMenuItem.Click
+        ViewLogs.ShowDialog()
+    End Sub
+
     Private Sub WrittenByQuabetorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles WrittenByQuabetorToolStripMenuItem.Click
         About.ShowDialog()
     End Sub
@@ -793,11 +943,11 @@ Partial Public Class Main
         End With
     End Sub
 
-    Private Sub SearchSubfoldersToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub SearchSubfoldersToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles SearchSubfoldersToolStripMenuItem.CheckedChanged
         Configurations.SearchSubfolders = SearchSubfoldersToolStripMenuItem.Checked
     End Sub
 
-    Private Sub PSVitaReadyToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub PSVitaReadyToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles PSVitaReadyToolStripMenuItem.CheckedChanged
         Configurations.PSVitaReady = PSVitaReadyToolStripMenuItem.Checked
         ' In this mode the naming pattern cannot be chosen.
         If Configurations.PSVitaReady Then
@@ -838,11 +988,11 @@ Partial Public Class Main
         listViewUMDs.EndUpdate()
     End Sub
 
-    Private Sub AutoAddCopyToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub AutoAddCopyToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles AutoAddCopyToolStripMenuItem.CheckedChanged
         Configurations.AllowCopyNums = AutoAddCopyToolStripMenuItem.Checked
     End Sub
 
-    Private Sub VerifyISOsToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub VerifyISOsToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles VerifyISOsToolStripMenuItem.CheckedChanged
         Configurations.VerifyISOs = VerifyISOsToolStripMenuItem.Checked
     End Sub
 
