@@ -52,8 +52,6 @@ Public Class MySFOReader
     ''' Returns "" for a key the table does not hold.
     ''' </summary>
     Public Function GetSFOValue(ByVal key As String, ByVal item As SFOItems) As String
-        Dim value As String = ""
-        _values.TryGetValue(key, value)
-        Return value
+        Return If(_values.ContainsKey(key), _values(key), "")
     End Function
 End Class
