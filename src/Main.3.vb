@@ -261,10 +261,9 @@ Partial Public Class Main
                 For Each Line As String In File.ReadAllLines(CFGFilePath)
                     Dim Setting As Reflection.FieldInfo = GetType(Configurations).GetField(Line.Split("="c)(0))
                     Dim Value As String = Line.Substring(Line.IndexOf("="c) + 1)
-                    If Setting Is Nothing Then
-                    ElseIf Setting.Name = "FormatsProfile" Then
+                    If Setting IsNot Nothing AndAlso Setting.Name = "FormatsProfile" Then
                         Configurations.FormatsProfile.Add(Value)
-                    Else
+                    ElseIf Setting IsNot Nothing Then
                         Setting.SetValue(Configurations, Convert.ChangeType(Value, Setting.FieldType))
                     End If
                 Next
