@@ -9,6 +9,9 @@ Public Class StartTests
                     Assert.Equal(26, form.comboBoxOrderFormat.Items.Count)
                     Assert.Equal("%NAME%", form.comboBoxOrderFormat.Text)
                     Assert.True(form.buttonRenameNames.Enabled)
+                    ' Under the test host, StartupPath is the host's folder: the file is looked for beside the program.
+                    Dim readme As String = Path.Combine(Path.GetDirectoryName(New Uri(GetType(Main).Assembly.CodeBase).LocalPath), Path.GetFileName(form.ReadmeFile))
+                    Assert.Contains("%SP%>", File.ReadAllText(readme))
                     AddDiscs(form, disc)
                     Assert.Equal("Urbanix", Row(form, "urbanix.iso").SubItems(3).Text)
                 End Sub)
