@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports PSPISORenamer
 
 Public Class AddingTests
@@ -73,7 +72,7 @@ Public Class AddingTests
         Dim lone As String = MakeIso(Path.Combine(NewFolder(), "single.iso"), "NPUZ00077")
         RunMain(Sub(form)
                     Dim data As New DataObject(DataFormats.FileDrop, New String() {folder, lone})
-                    GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.listViewUMDs, {New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+                    Raise(form.listViewUMDs, "OnDragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                     WaitFor(form.backgroundWorkerAddingFiles)
                     Assert.Equal({"dropped.iso", "single.iso"}, form.listViewUMDs.Items.Cast(Of ListViewItem).Select(Function(item) item.Text).OrderBy(Function(name) name))
                     Assert.True(form.buttonRenameNames.Enabled)

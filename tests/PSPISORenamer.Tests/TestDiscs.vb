@@ -161,6 +161,32 @@ Friend Module TestDiscs
         WaitFor(form.backgroundWorkerAddingFiles)
     End Sub
 
+    ''' <summary>Raises a control's event as Windows Forms does, through its protected On method.</summary>
+    Public Sub Raise(control As Control, onMethod As String, args As EventArgs)
+        GetType(Control).GetMethod(onMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {args})
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a menu item that opens a modal dialog: a timer drives the dialog once it shows, and
+    ''' the driver closes it. A dialog still open a tick later is closed here and fails the test.
+    ''' </summary>
+    Public Sub DriveDialog(Of T As Form)(item As ToolStripMenuItem, drive As Action(Of T))
+        Dim driven As Boolean = False, leftOpen As Boolean = False
+        Dim driver As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler driver.Tick, Sub()
+                                    For Each dialog As T In Application.OpenForms.OfType(Of T)().Where(Function(shown) shown.Visible).ToArray()
+                                        leftOpen = driven
+                                        If driven Then dialog.Close() Else drive(dialog)
+                                        driven = True
+                                    Next
+                                End Sub
+        driver.Start()
+        item.PerformClick()
+        driver.Stop()
+        Assert.True(driven, "The dialog did not open.")
+        Assert.False(leftOpen, "The dialog stayed open.")
+    End Sub
+
     Public Function Row(form As Main, fileName As String) As ListViewItem
         Return form.listViewUMDs.Items.Cast(Of ListViewItem).Single(Function(item) item.Text = fileName)
     End Function
