@@ -43,11 +43,10 @@ Public Class AdvConfigs
     End Sub
 
     Private Sub buttonDel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles buttonDel.Click
-        ' Only text equal to an existing entry removes anything, and the entry removed is the one
-        ' at SelectedIndex.
+        ' Only text equal to an existing entry removes anything, and the entry removed is that one.
         If Not comboBoxFormatsProfile.Text.Trim = "" Then
             If comboBoxFormatsProfile.Items.Contains(comboBoxFormatsProfile.Text) Then
-                comboBoxFormatsProfile.Items.RemoveAt(comboBoxFormatsProfile.SelectedIndex)
+                comboBoxFormatsProfile.Items.Remove(comboBoxFormatsProfile.Text)
             End If
         End If
     End Sub

@@ -162,7 +162,15 @@ Module StringFunctions
             ' An upper bound of len - 1 gives exactly len bytes, and a length of 0 gives an empty
             ' array.
             buffer = New Byte(len - 1) {}
-            FileReader.Read(buffer, 0, buffer.Length)
+            ' Read may return fewer bytes than asked, and 0 at the end of the file; a file shorter
+            ' than fileLength gives only the bytes it holds.
+            Dim total As Integer = 0
+            Dim count As Integer = -1
+            While total < buffer.Length AndAlso count <> 0
+                count = FileReader.Read(buffer, total, buffer.Length - total)
+                total += count
+            End While
+            ReDim Preserve buffer(total - 1)
         End Using
 
         Return buffer
@@ -190,10 +198,11 @@ Module StringFunctions
     Sub CompressDB()
         Dim sourceFileName As String = "D:\VB.NET Projects\PSPISORenamer\PSPISORenamer\Database\PSPISORenamer.db"
         Dim tempFileName As String = "D:\VB.NET Projects\PSPISORenamer\PSPISORenamer\Database\PSPISORenamer.db.decompressed"
-        ' FileMode.Create truncates any existing database before the new data is written.
+        ' The text is read before FileMode.Create truncates the existing database, so a missing or
+        ' locked text file leaves the database as it was.
+        Dim originalFileData() As Byte = File.ReadAllBytes(tempFileName)
         Using compressedFileStream As FileStream = New FileStream(sourceFileName, FileMode.Create, FileAccess.ReadWrite, FileShare.Read)
             Dim fileHeader() As Byte = New Byte(15) {&H7F, &H44, &H42, &H46, 0, 0, 1, 0, &H45, &H11, 0, 0, 0, 0, 0, 0}
-            Dim originalFileData() As Byte = File.ReadAllBytes(tempFileName)
             Dim compressedData() As Byte = Compress(originalFileData)
             ' The output is a 16-byte header followed by raw deflate data, so a reader must skip
             ' 16 bytes before calling Decompress.

@@ -38,7 +38,9 @@ Public Class MenuTests
                                                                                   configs.comboBoxCase.SelectedIndex = 1
                                                                                   configs.comboBoxFormatsProfile.Text = "%NAME% [%REGION%]"
                                                                                   configs.buttonAdd.PerformClick()
-                                                                                  configs.comboBoxFormatsProfile.SelectedItem = "%CRC32%"
+                                                                                  configs.comboBoxFormatsProfile.SelectedItem = "%NAME%"
+                                                                                  ' Typed into the box's edit field (Mono's textbox_ctrl) with another entry selected
+                                                                                  CType(GetType(ComboBox).GetField("textbox_ctrl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(configs.comboBoxFormatsProfile), TextBox).Text = "%CRC32%"
                                                                                   configs.buttonDel.PerformClick()
                                                                                   configs.comboBoxFormatsProfile.SelectedItem = "%NAME% [%REGION%]"
                                                                                   preview = configs.textBoxFormatsProfilePreview.Text
