@@ -1,4 +1,4 @@
-Imports CISOReader.CISOReader
+Imports CISOFormats
 Imports System.Runtime.InteropServices
 Imports System.IO
 Imports Microsoft.Win32
