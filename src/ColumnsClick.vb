@@ -67,10 +67,10 @@ Partial Public Class ColumnsClick
             ' Accumulates widths until they pass the click point. With widths 100 and 150 and
             ' a click 120 px from the header start, 100 is not past it but 250 is, so the
             ' second column is chosen.
-            Dim temp = 0
+            Dim totalWidth = 0
             For Each header As ColumnHeader In GetOrderedHeaders(m_listview)
-                temp += header.Width
-                If temp > posRelToHeaderStart Then
+                totalWidth += header.Width
+                If totalWidth > posRelToHeaderStart Then
                     HandleRightClickOnHeader(header)
                     Exit For
                 End If

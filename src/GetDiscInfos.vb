@@ -290,11 +290,11 @@ Friend Class GetDiscInfos
                             paramStream.Read(buffer, 0, buffer.Length)
 
                             Using StreamParam As MemoryStream = New MemoryStream(buffer)
-                                Dim CIP As MySFOReader = New MySFOReader()
+                                Dim sfoReader As MySFOReader = New MySFOReader()
 
-                                CIP.ReadSFOfromStream(StreamParam, 0)
-                                ParentalLevel = CIP.GetSFOValue("PARENTAL_LEVEL", MySFOReader.SFOItems.KeyValue).Trim()
-                                FirmwareVersion = CIP.GetSFOValue("PSP_SYSTEM_VER", MySFOReader.SFOItems.KeyValue).Trim()
+                                sfoReader.ReadSFOfromStream(StreamParam, 0)
+                                ParentalLevel = sfoReader.GetSFOValue("PARENTAL_LEVEL", MySFOReader.SFOItems.KeyValue).Trim()
+                                FirmwareVersion = sfoReader.GetSFOValue("PSP_SYSTEM_VER", MySFOReader.SFOItems.KeyValue).Trim()
                             End Using
                         End Using
                     End If
@@ -325,16 +325,16 @@ Friend Class GetDiscInfos
                                     ' PARAM.SFO data within its first sector is parsed.
                                     bytes = ICompressedIsoExtensions.CombineAsASingleByteArray(csoReader.ReadBlocksDecompressed(valueSector, 1))
                                     bw2.Write(bytes)
-                                    Dim CIP As MySFOReader = New MySFOReader()
-                                    CIP.ReadSFOfromStream(stream2, 0)
-                                    Dim DiscID As String = CIP.GetSFOValue("DISC_ID", MySFOReader.SFOItems.KeyValue).Trim()
+                                    Dim sfoReader As MySFOReader = New MySFOReader()
+                                    sfoReader.ReadSFOfromStream(stream2, 0)
+                                    Dim DiscID As String = sfoReader.GetSFOValue("DISC_ID", MySFOReader.SFOItems.KeyValue).Trim()
 
                                     ' A DISC_ID of at least 9 characters is taken as proof
                                     ' that the sector really held PARAM.SFO before its values
                                     ' are stored.
                                     If (Not DiscID.Trim() = "") AndAlso (DiscID.Trim().Length >= 9) Then
-                                        ParentalLevel = CIP.GetSFOValue("PARENTAL_LEVEL", MySFOReader.SFOItems.KeyValue).Trim()
-                                        FirmwareVersion = CIP.GetSFOValue("PSP_SYSTEM_VER", MySFOReader.SFOItems.KeyValue).Trim()
+                                        ParentalLevel = sfoReader.GetSFOValue("PARENTAL_LEVEL", MySFOReader.SFOItems.KeyValue).Trim()
+                                        FirmwareVersion = sfoReader.GetSFOValue("PSP_SYSTEM_VER", MySFOReader.SFOItems.KeyValue).Trim()
                                     End If
                                 End Using
                             End Using
@@ -372,9 +372,9 @@ Friend Class GetDiscInfos
                         paramStream.Read(buffer, 0, buffer.Length)
 
                         Using StreamParam As MemoryStream = New MemoryStream(buffer)
-                            Dim CIP As MySFOReader = New MySFOReader()
-                            CIP.ReadSFOfromStream(StreamParam, 0)
-                            Dim DiscID As String = CIP.GetSFOValue("DISC_ID", MySFOReader.SFOItems.KeyValue).Trim()
+                            Dim sfoReader As MySFOReader = New MySFOReader()
+                            sfoReader.ReadSFOfromStream(StreamParam, 0)
+                            Dim DiscID As String = sfoReader.GetSFOValue("DISC_ID", MySFOReader.SFOItems.KeyValue).Trim()
                             Return DiscID
                         End Using
                     End Using
@@ -434,12 +434,12 @@ Friend Class GetDiscInfos
                                 bytes = New Byte() {}
                                 bytes = ICompressedIsoExtensions.CombineAsASingleByteArray(csoReader.ReadBlocksDecompressed(valueSector, 1))
                                 bw2.Write(bytes)
-                                Dim CIP As MySFOReader = New MySFOReader()
-                                CIP.ReadSFOfromStream(stream2, 0)
-                                Dim DiscID As String = CIP.GetSFOValue("DISC_ID", MySFOReader.SFOItems.KeyValue).Trim()
+                                Dim sfoReader As MySFOReader = New MySFOReader()
+                                sfoReader.ReadSFOfromStream(stream2, 0)
+                                Dim DiscID As String = sfoReader.GetSFOValue("DISC_ID", MySFOReader.SFOItems.KeyValue).Trim()
 
                                 If (Not DiscID.Trim() = "") AndAlso (DiscID.Trim().Length >= 9) Then
-                                    Dim textBIN As String = CIP.GetSFOValue("DISC_ID", MySFOReader.SFOItems.KeyValue).Trim()
+                                    Dim textBIN As String = sfoReader.GetSFOValue("DISC_ID", MySFOReader.SFOItems.KeyValue).Trim()
                                     Return textBIN
                                 Else
                                     Main.LogsBuilder.AppendLine("An error occurred while processing iso\cso file:").AppendLine("Not a proper CISO file, missing UMD_DATA.BIN and PARAM.SFO").AppendLine(InputFile).AppendLine()
@@ -457,12 +457,12 @@ Friend Class GetDiscInfos
         Return Nothing
     End Function
 
-    Public Sub loadDisc(_inputfile As String, _crr32str As String)
+    Public Sub loadDisc(_inputfile As String, _crc32str As String)
         Try
             InputFile = _inputfile
             ' Anything not ending in .iso is labelled CSO.
             Format = If(_inputfile.ToLower().EndsWith(".iso"), "ISO", "CSO")
-            Vcrc32 = _crr32str
+            Vcrc32 = _crc32str
 
             If InputFile.ToLower().EndsWith(".iso") Then
                 ID = UMD_DATA_PARAM(InputFile)
@@ -506,13 +506,13 @@ Friend Class GetDiscInfos
             ' With a CRC, an entry matches only if the ID equals any of its cells and column 3
             ' equals the CRC, compared case-insensitively. Exit For leaves only the cell loop,
             ' so later matching entries are still applied and the last one wins.
-            If _crr32str.Trim() <> "" Then
+            If _crc32str.Trim() <> "" Then
                 For Each entry As String In _db_content
                     For Each cell As String In entry.Split(Convert.ToChar(vbTab))
 
                         If (Not cell.Trim() = "") AndAlso (ID.Trim().ToUpper() = cell.ToUpper()) Then
 
-                            If entry.Split(Convert.ToChar(vbTab))(3).ToUpper() = _crr32str.ToUpper() Then
+                            If entry.Split(Convert.ToChar(vbTab))(3).ToUpper() = _crc32str.ToUpper() Then
                                 ' SetProperties replaces ID with column 0 of the entry, so
                                 ' later comparisons use that value, not the ID read from the
                                 ' disc.
@@ -615,10 +615,10 @@ Friend Class GetDiscInfos
             ' stored value uses EmuList's casing.
             Dim GameTagValue = "PSP"
 
-            For Each taname As String In EmuList
+            For Each tagName As String In EmuList
 
-                If entry.Split(Convert.ToChar(vbTab))(11).ToLower() = taname.ToLower() Then
-                    GameTagValue = taname
+                If entry.Split(Convert.ToChar(vbTab))(11).ToLower() = tagName.ToLower() Then
+                    GameTagValue = tagName
                     Exit For
                 End If
             Next

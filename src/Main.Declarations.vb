@@ -72,7 +72,7 @@ Partial Public Class Main
     ''' <summary>
     ''' &amp;H10000 matches the Win32 list view extended style bit for double buffering.
     ''' </summary>
-    Public Const TVS_EX_DOUBLEBUFFER As Integer = &H10000
+    Public Const LVS_EX_DOUBLEBUFFER As Integer = &H10000
 
     'PSP Database File, CFG File Path and Readme File Path
     Public PSPDatabaseFile As String
@@ -96,7 +96,7 @@ Partial Public Class Main
     Public ListOfAddedFilesAndFolders As New ArrayList
 
     'for saving the list of found psp file from scan
-    Dim ListOfFoundedFiles As New ArrayList
+    Dim ListOfFoundFiles As New ArrayList
 
     'For Sortings
     Dim listOfLangs As ArrayList = New ArrayList From {"Arabic, ar, ara", "Chinese, zh, zho", "Czech, cs, ces", "Danish, da, dan", "German, de, deu", "Greek, el, ell", "English, en, eng", "Spanish, es, spa", "Finnish, fi, fin", "French, fr, fra", "Hindi, hi, hin", "Hungarian, hu, hun", "Italian, it, ita", "Japanese, ja, jpn", "Korean, ko, kor", "Dutch, nl, nld", "Norwegian, no, nor", "Polish, pl, pol", "Portuguese, pt, por", "Swedish, sv, swe", "Turkish, tr, tur"}

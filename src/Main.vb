@@ -210,8 +210,8 @@ Partial Public Class Main
                 ' becomes a double quote.
                 If listViewUMDs.Items.Count = 0 Then textBoxResults.Text = "*Drag'n'Drop* or Press *File->Add* to add ISO\CSO files".Replace("*", Chr(34))
             ElseIf e.KeyData = (Keys.A Or Keys.Control) Then
-                For un As Integer = 0 To listViewUMDs.Items.Count - 1
-                    listViewUMDs.Items.Item(un).Selected = True
+                For i As Integer = 0 To listViewUMDs.Items.Count - 1
+                    listViewUMDs.Items.Item(i).Selected = True
                 Next
             End If
         Else
@@ -289,7 +289,7 @@ Partial Public Class Main
         Try
             If Configurations.ColumnsOrder <> "" Then ColumnsReOrders.LoadColumnsOrder(listViewUMDs, Configurations.ColumnsOrder)
             SetWindowTheme(listViewUMDs.Handle, "explorer", Nothing)
-            SendMessage(listViewUMDs.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, TVS_EX_DOUBLEBUFFER, TVS_EX_DOUBLEBUFFER)
+            SendMessage(listViewUMDs.Handle, LVM_SETEXTENDEDLISTVIEWSTYLE, LVS_EX_DOUBLEBUFFER, LVS_EX_DOUBLEBUFFER)
         Catch ex As Exception
             LogsBuilder.AppendLine("An error occurred while setting up the list:").AppendLine(ex.Message).AppendLine()
         End Try
@@ -535,22 +535,22 @@ Partial Public Class Main
         ' InvalidCastException. BeginUpdate/EndUpdate hold redraws while many columns change.
         listViewUMDs.BeginUpdate()
         If AllToolStripMenuItem.Checked Then
-            For su As Integer = 0 To contextMenuColumns.Items.Count - 1
-                If contextMenuColumns.Items(su).Name <> "AllToolStripMenuItem" Then
+            For i As Integer = 0 To contextMenuColumns.Items.Count - 1
+                If contextMenuColumns.Items(i).Name <> "AllToolStripMenuItem" Then
                     ' While All is checked, each column item is unchecked, clicked and then
                     ' disabled so it cannot be toggled on its own.
-                    CType(contextMenuColumns.Items(su), ToolStripMenuItem).Checked = False
-                    CType(contextMenuColumns.Items(su), ToolStripMenuItem).PerformClick()
-                    CType(contextMenuColumns.Items(su), ToolStripMenuItem).Enabled = False
+                    CType(contextMenuColumns.Items(i), ToolStripMenuItem).Checked = False
+                    CType(contextMenuColumns.Items(i), ToolStripMenuItem).PerformClick()
+                    CType(contextMenuColumns.Items(i), ToolStripMenuItem).Enabled = False
                 End If
             Next
         Else
             ' Unchecking All re-enables each column item before clicking it; a disabled item would
             ' not respond to PerformClick.
-            For s As Integer = 0 To contextMenuColumns.Items.Count - 1
-                If contextMenuColumns.Items(s).Name <> "AllToolStripMenuItem" Then
-                    CType(contextMenuColumns.Items(s), ToolStripMenuItem).Enabled = True
-                    CType(contextMenuColumns.Items(s), ToolStripMenuItem).PerformClick()
+            For i As Integer = 0 To contextMenuColumns.Items.Count - 1
+                If contextMenuColumns.Items(i).Name <> "AllToolStripMenuItem" Then
+                    CType(contextMenuColumns.Items(i), ToolStripMenuItem).Enabled = True
+                    CType(contextMenuColumns.Items(i), ToolStripMenuItem).PerformClick()
                 End If
             Next
         End If
@@ -574,23 +574,23 @@ Partial Public Class Main
     End Function
 
     Private Sub backgroundWorkerAddingFiles_DoWork(sender As Object, e As DoWorkEventArgs) Handles backgroundWorkerAddingFiles.DoWork
-        ListOfFoundedFiles.Clear()
+        ListOfFoundFiles.Clear()
         For Each Added As String In ListOfAddedFilesAndFolders.ToArray
             If Directory.Exists(Added) Then
-                ListOfFoundedFiles.AddRange(_SearchInsideFolders.GetFiles(Added, Configurations.SearchSubfolders))
+                ListOfFoundFiles.AddRange(_SearchInsideFolders.GetFiles(Added, Configurations.SearchSubfolders))
             ElseIf Added.ToLower.EndsWith(".iso") Or Added.ToLower.EndsWith(".cso") Then
-                ListOfFoundedFiles.Add(Added)
+                ListOfFoundFiles.Add(Added)
             End If
         Next
-        For i As Integer = 0 To ListOfFoundedFiles.Count - 1
+        For i As Integer = 0 To ListOfFoundFiles.Count - 1
             If backgroundWorkerAddingFiles.CancellationPending Then
                 e.Cancel = True
                 Exit For
             End If
-            Dim ISOFile As String = CStr(ListOfFoundedFiles(i))
+            Dim ISOFile As String = CStr(ListOfFoundFiles(i))
             Dim DiscInfos As New GetDiscInfos(PSPDatabaseFile, If(BuiltInDatabase, BuiltInDatabaseBytes(), Nothing))
             DiscInfos.loadDisc(ISOFile, If(Configurations.VerifyISOs, GetCrc32.GetFileCrc32(ISOFile), ""))
-            backgroundWorkerAddingFiles.ReportProgress(CInt((i + 1) * 100 / ListOfFoundedFiles.Count), DiscInfos)
+            backgroundWorkerAddingFiles.ReportProgress(CInt((i + 1) * 100 / ListOfFoundFiles.Count), DiscInfos)
         Next
     End Sub
 
@@ -857,8 +857,8 @@ Partial Public Class Main
             Else
                 ' For any other OutputCase, the case is applied to the Text already set above.
                 ' Languages at 14 is outside this range and was cased when it was set.
-                For sul As Integer = 1 To 13
-                    listViewUMDs.Items.Item(i).SubItems(sul).Text = SetOutputCases(listViewUMDs.Items.Item(i).SubItems(sul).Text)
+                For sub_item As Integer = 1 To 13
+                    listViewUMDs.Items.Item(i).SubItems(sub_item).Text = SetOutputCases(listViewUMDs.Items.Item(i).SubItems(sub_item).Text)
                 Next
             End If
         Next
@@ -907,14 +907,14 @@ Partial Public Class Main
         If Configurations.ColumnsAutoResize Then
             If listViewUMDs.Items.Count > 0 Then
                 ' Only visible columns (width above 0) are resized, so hidden columns stay hidden.
-                For aze As Integer = 0 To listViewUMDs.Columns.Count - 1
+                For i As Integer = 0 To listViewUMDs.Columns.Count - 1
                     ' Column 1 is always set to 60 rather than fitted to its content.
-                    If aze = 1 Then
+                    If i = 1 Then
                         ' to get always 60 width
-                        If listViewUMDs.Columns.Item(aze).Width > 0 Then listViewUMDs.Columns.Item(aze).Width = 60
+                        If listViewUMDs.Columns.Item(i).Width > 0 Then listViewUMDs.Columns.Item(i).Width = 60
                     Else
-                        If listViewUMDs.Columns.Item(aze).Width > 0 Then
-                            listViewUMDs.Columns.Item(aze).AutoResize(ColumnHeaderAutoResizeStyle.ColumnContent)
+                        If listViewUMDs.Columns.Item(i).Width > 0 Then
+                            listViewUMDs.Columns.Item(i).AutoResize(ColumnHeaderAutoResizeStyle.ColumnContent)
                         End If
                     End If
                 Next

@@ -187,12 +187,12 @@ Module StringFunctions
         Return True
     End Function
 
-    Private Function Byte2Str(gByte() As Byte) As String
-        Dim r_value As String = ""
-        For s_wk = 0 To gByte.Length - 1
-            r_value &= Chr(gByte(s_wk))
+    Private Function Byte2Str(bytes() As Byte) As String
+        Dim result As String = ""
+        For i = 0 To bytes.Length - 1
+            result &= Chr(bytes(i))
         Next
-        Return r_value
+        Return result
     End Function
 
     Sub CompressDB()
