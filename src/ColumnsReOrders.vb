@@ -17,17 +17,16 @@ Public Class ColumnsReOrders
         Dim i As Integer = 0
         Dim count As Long = lv.Columns.Count
         Dim lParam(count - 1) As Integer
-        For Each x As String In orders.Split(Chr(124))
+        For Each x As String In orders.Split("|"c)
             If x.Trim() <> "" Then
                 lParam(i) = Val(x)
                 i = i + 1
             End If
         Next
-        Dim result As Long
         lv.BeginUpdate()
         ' The return value is not checked; an invalid order array is simply not applied by the
         ' list view.
-        result = SendMessage(lv.Handle, LVM_SETCOLUMNORDERARRAY, count, lParam)
+        SendMessage(lv.Handle, LVM_SETCOLUMNORDERARRAY, count, lParam)
         lv.EndUpdate()
     End Sub
 
@@ -38,7 +37,7 @@ Public Class ColumnsReOrders
         ' The order array is returned only when SendMessage reports 1. Any other result yields
         ' Nothing.
         Dim result As Long = SendMessage(lv.Handle, LVM_GETCOLUMNORDERARRAY, count, lParam)
-        Dim nb As String
+        Dim nb As Integer
         If result = 1 Then
             For Each nb In lParam
                 sb.Append(nb).Append("|")

@@ -26,10 +26,10 @@ Friend Class GetDiscInfos
         ' The file on disk takes precedence; the embedded bytes are used only when it is
         ' absent. If db_bytes is Nothing, the MemoryStream constructor throws, the error is
         ' logged, and the database stays empty.
-        If File.Exists(db_file.ToString()) Then
+        If File.Exists(db_file) Then
             Try
                 Dim aContent As New StringBuilder
-                Using fs As New FileStream(db_file.ToString(), FileMode.Open, FileAccess.Read, FileShare.Read)
+                Using fs As New FileStream(db_file, FileMode.Open, FileAccess.Read, FileShare.Read)
                     ' The first 16 bytes of the database are a header and are skipped. For
                     ' example, a 1040-byte file leaves 1024 compressed bytes. A file shorter
                     ' than 16 bytes gives a negative array size, which is caught and logged.
@@ -320,7 +320,6 @@ Friend Class GetDiscInfos
 
                             Using stream2 As MemoryStream = New MemoryStream()
                                 Using bw2 As BinaryWriter = New BinaryWriter(stream2)
-                                    bytes = New Byte(-1) {}
                                     ' Only one 2048-byte block is decompressed, so only
                                     ' PARAM.SFO data within its first sector is parsed.
                                     bytes = ICompressedIsoExtensions.CombineAsASingleByteArray(csoReader.ReadBlocksDecompressed(valueSector, 1))
@@ -362,8 +361,7 @@ Friend Class GetDiscInfos
                         ' bytes are taken as the ID.
                         Dim bin_data As Byte() = New Byte(9) {}
                         binStream.Read(bin_data, 0, bin_data.Length)
-                        Dim textBIN As String = Encoding.ASCII.GetString(bin_data)
-                        Return textBIN
+                        Return Encoding.ASCII.GetString(bin_data)
                     End Using
                 ElseIf cd.Exists("PSP_GAME\PARAM.SFO") Then
 
@@ -424,14 +422,12 @@ Friend Class GetDiscInfos
                         Using binStream As Stream = cd.OpenFile("UMD_DATA.BIN", FileMode.Open)
                             Dim bin_data As Byte() = New Byte(9) {}
                             binStream.Read(bin_data, 0, bin_data.Length)
-                            Dim textBIN As String = Encoding.ASCII.GetString(bin_data)
-                            Return textBIN
+                            Return Encoding.ASCII.GetString(bin_data)
                         End Using
                     Else
 
                         Using stream2 As MemoryStream = New MemoryStream()
                             Using bw2 As BinaryWriter = New BinaryWriter(stream2)
-                                bytes = New Byte() {}
                                 bytes = ICompressedIsoExtensions.CombineAsASingleByteArray(csoReader.ReadBlocksDecompressed(valueSector, 1))
                                 bw2.Write(bytes)
                                 Dim sfoReader As MySFOReader = New MySFOReader()
@@ -439,8 +435,7 @@ Friend Class GetDiscInfos
                                 Dim DiscID As String = sfoReader.GetSFOValue("DISC_ID", MySFOReader.SFOItems.KeyValue).Trim()
 
                                 If (Not DiscID.Trim() = "") AndAlso (DiscID.Trim().Length >= 9) Then
-                                    Dim textBIN As String = sfoReader.GetSFOValue("DISC_ID", MySFOReader.SFOItems.KeyValue).Trim()
-                                    Return textBIN
+                                    Return DiscID
                                 Else
                                     Main.LogsBuilder.AppendLine("An error occurred while processing iso\cso file:").AppendLine("Not a proper CISO file, missing UMD_DATA.BIN and PARAM.SFO").AppendLine(InputFile).AppendLine()
                                 End If

@@ -979,10 +979,9 @@ Partial Public Class Main
                 End If
             End If
         Next
-        ' Column 12 is given a fixed width of 80 whenever it is visible. The string "80" is
-        ' converted to an Integer implicitly.
+        ' Column 12 is given a fixed width of 80 whenever it is visible.
         If listViewUMDs.Columns.Item(12).Width > 15 Then
-            columnTag.Width = "80"
+            columnTag.Width = 80
         End If
         listViewUMDs.EndUpdate()
     End Sub

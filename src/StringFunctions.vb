@@ -107,9 +107,8 @@ Module StringFunctions
                     End If
                 Next
             ElseIf replacewith.Trim <> "" Then 'String.Replace(oldVal, newVal)
-                Dim replaceWith_ As String = replacewith
                 For Each item In char2trim
-                    str = str.Replace(item, replaceWith_)
+                    str = str.Replace(item, replacewith)
                 Next
             End If
         End If
@@ -154,14 +153,11 @@ Module StringFunctions
     End Function
 
     Function GetBytesFromFile(ByVal fileName As String, ByVal fileLength As Long) As Byte()
-        Dim len As Long = fileLength
-
         Dim buffer() As Byte
-        buffer = Nothing
         Using FileReader As New System.IO.FileStream(fileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
-            ' An upper bound of len - 1 gives exactly len bytes, and a length of 0 gives an empty
-            ' array.
-            buffer = New Byte(len - 1) {}
+            ' An upper bound of fileLength - 1 gives exactly fileLength bytes, and a length of 0
+            ' gives an empty array.
+            buffer = New Byte(fileLength - 1) {}
             ' Read may return fewer bytes than asked, and 0 at the end of the file; a file shorter
             ' than fileLength gives only the bytes it holds.
             Dim total As Integer = 0
