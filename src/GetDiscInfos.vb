@@ -639,15 +639,15 @@ Friend Class GetDiscInfos
         Array.Copy(src, src.Length - tmpid.Length, tmpid, 0, tmpid.Length - 1)
         ' Encoding.Default is the system ANSI code page, so non-ASCII bytes depend on the
         ' machine.
-        Return trimString(Byte2String(tmpid, System.Text.Encoding.[Default]))
+        Return trimString(Byte2String(tmpid, Encoding.Default))
     End Function
 
     Private Function trimString(str As String) As String
-        Return str.Replace("" & System.Convert.ToChar(0), "").Trim()
+        Return str.Replace(vbNullChar, "").Trim()
     End Function
 
     Private Function Byte2String(value As Byte(), Enc As System.Text.Encoding) As String
-        Return Enc.[GetString](value)
+        Return Enc.GetString(value)
     End Function
 
 End Class
